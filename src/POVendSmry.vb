@@ -318,14 +318,14 @@ Public Class POVendSmry
             .MultiSelect = True
         End With
 
-        Me.DataGridView1.Columns("seqno").Visible = False
+        Me.DataGridView1.Columns("SeqNo").Visible = False
 
         Me.DataGridView1.Columns("rowid").Width = 75
         Me.DataGridView1.Columns("rowid").HeaderText = "S.No."
         Me.DataGridView1.Columns("AcctCode").Width = 100
         Me.DataGridView1.Columns("AcctCode").HeaderText = "VENDOR-CODE"
         Me.DataGridView1.Columns("AcctDesc").Width = 300
-        Me.DataGridView1.Columns("ACCTDESC").HeaderText = "VENDOR-NAME"
+        Me.DataGridView1.Columns("AcctDesc").HeaderText = "VENDOR-NAME"
         Me.DataGridView1.Columns("Opening").Width = 100
         Me.DataGridView1.Columns("Opening").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         Me.DataGridView1.Columns("Opening").HeaderText = "OPENING"

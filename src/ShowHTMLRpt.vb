@@ -1,0 +1,3 @@
+Public Class ShowHTMLRpt
+
+End Class
