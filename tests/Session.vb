@@ -52,14 +52,14 @@ Public Module Session
     End Sub
 
     ' The session as the menu sets it after login; the screen shown with it.
-    Public Function Open(Optional ByVal access As String = "1111111") As POVendSmry
+    Public Function Open() As POVendSmry
         LoadData()
         dsnCompType = "MYSQL"
         dsnCompStr = DSN
         sCompName = "Test Co"
         scompnameprint = "Test Co"
         sUserId = "TESTER"
-        sAccess = access
+        sAccess = "1111111"
         sBranCode = "1"
         sYearTag = ""
         sReportLimitDays = 0
