@@ -354,7 +354,7 @@ Public Class POVendSmry
                 mypurchases = Val(DataGridView1.Rows(j).Cells("purchases").Value)
                 mypayments = Val(DataGridView1.Rows(j).Cells("PAYMENTS").Value)
 
-                myclosing = myopening + mypurchases - mypayments
+                myclosing = myopening - mypurchases + mypayments
                 DataGridView1.Rows(j).Cells("Closing").Value = myclosing
 
                 topening += myopening
@@ -431,6 +431,7 @@ Public Class POVendSmry
             With New ShowHTMLRpt
                 .WebBrowser1.DocumentText = htmlstringmain
                 .ShowDialog()
+                .Dispose()
             End With
         End If
     End Sub

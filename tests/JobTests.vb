@@ -2,7 +2,7 @@ Imports System.Reflection
 
 ' One test a job of the Vendor Summary screen, through the screen as the menu opens it.
 Public Class JobTests
-    Private ReadOnly Report As String() = {"V001|Alpha Supplies|-100|65|30|-65", "V002|Beta Traders|20|70|8|82", "|TOTAL:|-80|135|38|17"}
+    Private ReadOnly Report As String() = {"V001|Alpha Supplies|-100|65|30|-135", "V002|Beta Traders|20|70|8|-42", "|TOTAL:|-80|135|38|-177"}
 
     <Fact>
     Public Sub Open_SetsTitleRightsDateRangeAndBranches()
@@ -34,6 +34,11 @@ Public Class JobTests
             Assert.Equal(Color.LightGray, frm.DataGridView1.Rows(2).DefaultCellStyle.BackColor)
             Assert.Equal("2026-12-01", File.ReadAllText(Path.Combine(ParamDir, "datefm.txt")))
             Assert.Equal("2026-12-31", File.ReadAllText(Path.Combine(ParamDir, "dateto.txt")))
+            ' the closing carries into the next period's opening
+            frm.datefm.Value = #1/1/2027#
+            frm.dateto.Value = #1/31/2027#
+            frm.cmdShow.PerformClick()
+            Assert.Equal({"V001|Alpha Supplies|-135|11|0|-146", "V002|Beta Traders|-42|0|0|-42", "|TOTAL:|-177|11|0|-188"}, Rows(frm))
         End Using
     End Sub
 
@@ -89,9 +94,9 @@ Public Class JobTests
                     End Sub)
         End Using
         Assert.Equal({"""S.No."",""VENDOR-CODE"",""VENDOR-NAME"",""OPENING"",""PURCHASES"",""PAYMENTS"",""CLOSING""",
-                      """1"",""V001"",""Alpha Supplies"",""-100.0000"",""65.0000"",""30.0000"",""-65""",
-                      """2"",""V002"",""Beta Traders"",""20.0000"",""70.0000"",""8.0000"",""82""",
-                      """3"","""",""TOTAL:"",""-80"",""135"",""38"",""17"""}, File.ReadAllLines(target))
+                      """1"",""V001"",""Alpha Supplies"",""-100.0000"",""65.0000"",""30.0000"",""-135""",
+                      """2"",""V002"",""Beta Traders"",""20.0000"",""70.0000"",""8.0000"",""-42""",
+                      """3"","""",""TOTAL:"",""-80"",""135"",""38"",""-177"""}, File.ReadAllLines(target))
     End Sub
 
     <Fact>

@@ -7,7 +7,7 @@ Public Class RuleTests
             frm.acctcdfm.Text = "V002"
             frm.cmdShow.PerformClick()
             Assert.Equal("V002", frm.acctcdto.Text)
-            Assert.Equal({"V002|Beta Traders|20|70|8|82", "|TOTAL:|20|70|8|82"}, Rows(frm))
+            Assert.Equal({"V002|Beta Traders|20|70|8|-42", "|TOTAL:|20|70|8|-42"}, Rows(frm))
             frm.acctcdfm.Text = ""
             frm.acctcdto.Text = "V001"
             frm.cmdShow.PerformClick()
@@ -52,7 +52,7 @@ Public Class RuleTests
             frm.acctcdfm.Text = "C001"
             frm.acctcdto.Text = "V999"
             frm.cmdShow.PerformClick()
-            Assert.Equal({"C001|Cash|-20|8|114|-126", "V001|Alpha Supplies|-100|65|30|-65", "V001|Alpha Supplies|0|5|0|5", "V002|Beta Traders|20|70|8|82", "|TOTAL:|-100|148|152|-104"}.OrderBy(Function(r) r), Rows(frm).OrderBy(Function(r) r))
+            Assert.Equal({"C001|Cash|-20|8|114|86", "V001|Alpha Supplies|-100|65|30|-135", "V001|Alpha Supplies|0|5|0|-5", "V002|Beta Traders|20|70|8|-42", "|TOTAL:|-100|148|152|-96"}.OrderBy(Function(r) r), Rows(frm).OrderBy(Function(r) r))
         End Using
     End Sub
 
