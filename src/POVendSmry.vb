@@ -37,7 +37,7 @@ Public Class POVendSmry
         End Select
     End Function
 
-    Private Sub GLTranlist_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub POVendSmry_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim sAssmVersion As String = ""
         Dim sAssmName As String = Me.GetType.Assembly.GetName.Name
         sAssmName += ".dll"
@@ -436,7 +436,7 @@ Public Class POVendSmry
         End If
     End Sub
 
-    Private Sub GLTranlist_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+    Private Sub POVendSmry_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
         Me.Cursor = System.Windows.Forms.Cursors.Default
 
     End Sub
@@ -445,7 +445,7 @@ Public Class POVendSmry
         Me.Close()
     End Sub
 
-    Private Sub CompanyProfileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CompanyProfileToolStripMenuItem.Click
+    Private Sub ExportToExcelToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportToExcelToolStripMenuItem.Click
         If DataGridView1.Rows.Count <= 0 Then
             MsgBox("No Data Exist to Export!")
             Exit Sub

@@ -87,7 +87,7 @@ Public Class JobTests
         File.Delete(target)
         Using frm = Open()
             frm.cmdShow.PerformClick()
-            Dialogs(Sub() frm.CompanyProfileToolStripMenuItem.PerformClick(),
+            Dialogs(Sub() frm.ExportToExcelToolStripMenuItem.PerformClick(),
                     Sub(f)
                         f.Controls.OfType(Of ComboBox).Single(Function(c) c.Text = "POVendSmry.xls").Text = target
                         CType(f.AcceptButton, Button).PerformClick()

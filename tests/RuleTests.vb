@@ -60,7 +60,7 @@ Public Class RuleTests
     Public Sub EmptyGrid_PrintAndExportOnlySayThereIsNoData()
         Using frm = Open()
             Assert.Equal({"Data not exist for selected criteria"}, Dialogs(Sub() frm.cmdPrnt.PerformClick()))
-            Assert.Equal({"No Data Exist to Export!"}, Dialogs(Sub() frm.CompanyProfileToolStripMenuItem.PerformClick()))
+            Assert.Equal({"No Data Exist to Export!"}, Dialogs(Sub() frm.ExportToExcelToolStripMenuItem.PerformClick()))
         End Using
     End Sub
 End Class
