@@ -19,7 +19,7 @@ Public Class POVendSmry
         Dim strActiveControl As String
         Select Case CInt(msg.WParam)
             Case Windows.Forms.Keys.Return
-                strActiveControl = ActiveControl.GetType.Name.Trim.ToString.ToUpper
+                strActiveControl = ActiveControl.GetType.Name.Trim.ToUpper
                 If strActiveControl = "TextBox".ToUpper Then
                     SendKeys.Send("{tab}")
                     Return True
@@ -72,8 +72,7 @@ Public Class POVendSmry
         Dim xCnt As Integer
         BranchList.Enabled = True
         BranchList.Items.Clear()
-        Dim dtTable As DataTable = dtbranches
-        With dtTable
+        With dtbranches
             For xCnt = 0 To .Rows.Count - 1
                 BranchList.Items.Add(.Rows(xCnt)("brancode") & " - " & .Rows(xCnt)("brandesc"))
                 If .Rows(xCnt)("brancode") = sBranCode Then
@@ -115,7 +114,6 @@ Public Class POVendSmry
    
     Private Sub cmdShowReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdShow.Click
         Dim maxrows As Integer
-        Dim mdrcr As Double = 0
         Dim j As Integer
 
         Dim myopening As Double
@@ -148,7 +146,6 @@ Public Class POVendSmry
         On Error GoTo 0
 
         If sReportLimitDays <> 0 Then
-            maxrows = 0
             maxrows = DateDiff(DateInterval.Day, mdatefm, Now)
             maxrows += 1
             If maxrows > sReportLimitDays Then
@@ -302,7 +299,6 @@ Public Class POVendSmry
         mQuery += "select 9999,'','TOTAL:',0,0,0,0 "
         mQuery += "order by 1,2,3 "
 
-        dtTable = New DataTable("RptTable")
         dtTable = getdataseq(dsnCompType, dsnCompStr, mQuery)
 
         With DataGridView1
@@ -425,8 +421,7 @@ Public Class POVendSmry
 
         If destout = 1 Or destout = 2 Then
             Me.Cursor = System.Windows.Forms.Cursors.Default
-            Dim htmlstringmain As String = ""
-            htmlstringmain = ConvertToHtmlFile()
+            Dim htmlstringmain As String = ConvertToHtmlFile()
             Me.Cursor = System.Windows.Forms.Cursors.Default
             With New ShowHTMLRpt
                 .WebBrowser1.DocumentText = htmlstringmain
@@ -494,7 +489,6 @@ Public Class POVendSmry
 
 
     Private Function ConvertToHtmlFile() As String
-        ConvertToHtmlFile = ""
         Dim i, d As Integer
         Dim sbdyHeader As New StringBuilder()
 
@@ -510,20 +504,11 @@ Public Class POVendSmry
         sbdyHeader.Append("</head>")
         sbdyHeader.Append("<body>")
         sbdyHeader.Append("<br />")
-        sbdyHeader.Append("<center><h1>" & System.Net.WebUtility.HtmlEncode(Convert.ToString(scompnameprint)) & "</center></h1>")
+        sbdyHeader.Append("<center><h1>" & System.Net.WebUtility.HtmlEncode(scompnameprint) & "</center></h1>")
         sbdyHeader.Append("<center><h3>Vendor Summary</center></h3>")
 
         sbdyHeader.Append("<center><h3>For the period : " + Format(datefm.Value, sDTDefaultFMT) + " - " + Format(dateto.Value, sDTDefaultFMT) + "</center></h3>")
         sbdyHeader.Append("<br />")
-
-        Dim sFld As String
-
-        sFld = ""
-        sFld = "ROWID,TRANNO,ACCTCODE,ACCTDESC,OPENING,PURCHASES,PAYMENTS,CLOSING"
-
-        Dim sFldDeci As String
-        sFldDeci = ""
-        sFldDeci = "ROWID,TRANNO,OPENING,PURCHASES,PAYMENTS,CLOSING"
 
         sbdyHeader.Append("<p class='ex1'>")
         sbdyHeader.Append("<table width='100%' align='center' border='1px' cellpadding='5' cellspacing='0' ")
